@@ -4,8 +4,8 @@ Imports System.IO
 Imports System.Collections.Generic
 Imports System.Diagnostics
 Imports System.Text
-Imports BRIROVO.Utility.TFile
-Imports BRIROVO.Utility.General
+Imports TSSFL.Utility.TFile
+Imports TSSFL.Utility.General
 
 Public Class Main
     Private Class SizeSorter
