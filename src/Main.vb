@@ -878,7 +878,7 @@ Inp:            Dim key As String = InputBox(Localize("input_key_prompt"), , , -
             Return True
         Else
             MsgBox(Localize("no_removed") & vbCrLf & tn.Name, MsgBoxStyle.Exclamation)
-            tv.Nodes.Remove(tn)
+            tn.Remove()
             Return False
         End If
     End Function

@@ -13,8 +13,6 @@ Friend Module Ui
     Private ReadOnly Handled As New HashSet(Of Form)
     ''' <summary>The text of every modal box answered so far, in order.</summary>
     Friend ReadOnly Shown As New List(Of String)
-    ''' <summary>A folder of this run's own under /tmp, listed at level 2 of the tree.</summary>
-    Friend ReadOnly Root As String = "/tmp/1tp-tests-" & Process.GetCurrentProcess.Id
 
     Friend Sub Run(ByVal steps As Action)
         SyncLock Work
@@ -81,22 +79,89 @@ Friend Module Ui
             Dim text As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
             Dim label As Label = f.Controls.OfType(Of Label).FirstOrDefault
             Shown.Add(If(text IsNot Nothing, CStr(text.GetValue(f)), If(label IsNot Nothing AndAlso label.Text.Length > 0, label.Text, f.Text)))
-            If Replies.Count > 0 Then Replies.Dequeue()(f) Else f.DialogResult = DialogResult.Cancel
+            Dim reply As Action(Of Form) = If(Replies.Count > 0, Replies.Dequeue(), Sub(box) box.DialogResult = DialogResult.Cancel)
+            ' Run from the box's own loop, so that a box the reply opens is answered too.
+            Dim target As Form = f
+            Dim closed As FormClosedEventHandler = Nothing
+            closed = Sub(s, ev)
+                         Handled.Remove(target)
+                         RemoveHandler target.FormClosed, closed
+                     End Sub
+            AddHandler f.FormClosed, closed
+            f.BeginInvoke(New MethodInvoker(Sub() reply(target)))
+        Next
+    End Sub
+
+    ''' <summary>The addresses and paths the explorer stand-in was asked to open since the last call, sorted.</summary>
+    Friend Function Opened(ByVal count As Integer) As String()
+        Dim log As String = Environment.GetEnvironmentVariable("EXPLORER_LOG")
+        Dim lines As String() = {}
+        For i As Integer = 1 To 100
+            If File.Exists(log) Then lines = File.ReadAllLines(log)
+            If lines.Length >= count Then Exit For
+            Thread.Sleep(50)
+        Next
+        File.Delete(log)
+        Array.Sort(lines)
+        Return lines
+    End Function
+
+    ''' <summary>Waits while the program's own boxes and dialogs are answered.</summary>
+    Friend Sub Settle()
+        For i As Integer = 1 To 10
+            Application.DoEvents()
+            Thread.Sleep(20)
         Next
     End Sub
 
     ''' <summary>The program's Main window, started as the program starts it the first time it is needed.</summary>
     Friend ReadOnly Property Main As Main
         Get
-            If My.MyProject.Forms.Main.Visible Then Return My.MyProject.Forms.Main
-            Directory.CreateDirectory(Root)
-            My.Settings.Reset()
+            Dim m As Main = My.MyProject.Forms.Main
+            If m.Visible Then Return m
+            Environment.SetEnvironmentVariable("EXPLORER_LOG", Path.Combine(Path.GetTempPath, "1tp-explorer-" & Process.GetCurrentProcess.Id & ".log"))
             Dim splash As Splash = My.MyProject.Forms.Splash
-            My.MyProject.Forms.Main.Show()
+            Startup()
+            m.Show()
             Application.DoEvents()
-            Return My.MyProject.Forms.Main
+            Return m
         End Get
     End Property
+
+    ''' <summary>Raises the application's Startup event, as a start does.</summary>
+    Friend Sub Startup()
+        GetType(ApplicationServices.WindowsFormsApplicationBase).GetMethod("OnStartup", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(New My.MyApplication, {New ApplicationServices.StartupEventArgs(New ObjectModel.ReadOnlyCollection(Of String)({}))})
+    End Sub
+
+    ''' <summary>Main with nothing checked: each checked node is unticked and rows left by gone items dropped.</summary>
+    Friend Function Fresh() As Main
+        Dim m As Main = Main
+        For Each row As Object In m.lbCRS.Items.Cast(Of Object).Skip(1).ToList
+            Dim found As TreeNode() = m.tv.Nodes.Find(If(GetResFullPath(row.ToString), String.Empty).Trim, True)
+            If found.Length > 0 Then found(0).Checked = False
+        Next
+        While m.lbCRS.Items.Count > 1
+            m.lbCRS.Items.RemoveAt(1)
+        End While
+        m.lbCRS.Tag = Nothing
+        Shown.Clear()
+        Return m
+    End Function
+
+    ''' <summary>
+    ''' A new folder of the test's own in /tmp, with the given files (name, text): the folder is listed
+    ''' at level 2 with its size, what it holds at level 3 under the trial limit.
+    ''' </summary>
+    Friend Function Folder(ByVal name As String, ByVal ParamArray files As String()) As String
+        Dim dir As String = "/tmp/1tp-test-" & name
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Directory.CreateDirectory(dir)
+        For i As Integer = 0 To files.Length - 2 Step 2
+            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(dir, files(i))))
+            File.WriteAllText(Path.Combine(dir, files(i)), files(i + 1))
+        Next
+        Return dir
+    End Function
 
     ''' <summary>Clicks a toolbar, menu or drop-down item as the mouse does.</summary>
     Friend Sub Click(ByVal item As ToolStripItem)
