@@ -233,6 +233,7 @@ Public Class JobTests
                    Dim m As Main = Ui.Main
                    Try
                        Ui.Click(m.tsddbLang.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Deutsch"))
+                       My.Settings.Reload()
                        Assert.Equal("de", My.Settings.lang)
                        Dim de As New Xml.XmlDocument
                        de.Load(Path.Combine(startPath, "langs", "de.xml"))
@@ -240,6 +241,13 @@ Public Class JobTests
                        Assert.Equal(de.DocumentElement("online_help").GetAttribute("text"), m.tsmiHelp.Text)
                        Assert.Equal(de.DocumentElement("fs_right_prompt").GetAttribute("text"), m.lbCRS.Items(0))
                        Assert.True(DirectCast(m.tsddbLang.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Deutsch"), ToolStripMenuItem).Checked)
+                       Dim title As String = Nothing
+                       Ui.Answer(Sub(f)
+                                     title = f.Text
+                                     f.Close()
+                                 End Sub)
+                       Ui.Click(m.tsmiAbout)
+                       Assert.Equal(de.DocumentElement("about").GetAttribute("text") & "1Tree Pro", title)
                        Ui.Opened(0)
                        Ui.Click(m.tsddbLang.DropDownItems(m.tsddbLang.DropDownItems.Count - 1))
                        Assert.Equal({My.Settings.u_translate}, Ui.Opened(1))
