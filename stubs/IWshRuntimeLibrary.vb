@@ -112,15 +112,15 @@ Namespace IWshRuntimeLibrary
             Return total
         End Function
 
-        Public ReadOnly Property SubFolders As Folders
+        Public ReadOnly Property SubFolders As Items(Of Folder)
             Get
-                Return New Folders(_info)
+                Return New Items(Of Folder)(_info.GetDirectories.Select(Function(d) New Folder(d)))
             End Get
         End Property
 
-        Public ReadOnly Property Files As Files
+        Public ReadOnly Property Files As Items(Of File)
             Get
-                Return New Files(_info)
+                Return New Items(Of File)(_info.GetFiles.Select(Function(f) New File(f)))
             End Get
         End Property
     End Class
@@ -157,39 +157,14 @@ Namespace IWshRuntimeLibrary
         End Property
     End Class
 
-    ''' <summary>A folder's subfolders; reading them throws where the folder can't be listed.</summary>
-    Public Class Folders
+    ''' <summary>A folder's subfolders or files, listed when read: reading throws where the folder can't be listed.</summary>
+    Public Class Items(Of T)
         Implements IEnumerable
 
-        Private ReadOnly _items As New List(Of Folder)
+        Private ReadOnly _items As List(Of T)
 
-        Friend Sub New(ByVal dir As DirectoryInfo)
-            For Each sd As DirectoryInfo In dir.GetDirectories
-                _items.Add(New Folder(sd))
-            Next
-        End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _items.Count
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _items.GetEnumerator
-        End Function
-    End Class
-
-    ''' <summary>A folder's files; reading them throws where the folder can't be listed.</summary>
-    Public Class Files
-        Implements IEnumerable
-
-        Private ReadOnly _items As New List(Of File)
-
-        Friend Sub New(ByVal dir As DirectoryInfo)
-            For Each fi As FileInfo In dir.GetFiles
-                _items.Add(New File(fi))
-            Next
+        Friend Sub New(ByVal items As IEnumerable(Of T))
+            _items = items.ToList
         End Sub
 
         Public ReadOnly Property Count As Integer
