@@ -66,10 +66,11 @@ Namespace IWshRuntimeLibrary
         End Function
     End Class
 
-    Public Class Folder
-        Private ReadOnly _info As DirectoryInfo
+    ''' <summary>What a folder and a file share: the full path, the name and the drive that holds it.</summary>
+    Public MustInherit Class Item(Of TInfo As FileSystemInfo)
+        Protected ReadOnly _info As TInfo
 
-        Friend Sub New(ByVal info As DirectoryInfo)
+        Friend Sub New(ByVal info As TInfo)
             _info = info
         End Sub
 
@@ -90,6 +91,14 @@ Namespace IWshRuntimeLibrary
                 Return Drive.Holding(_info.FullName)
             End Get
         End Property
+    End Class
+
+    Public Class Folder
+        Inherits Item(Of DirectoryInfo)
+
+        Friend Sub New(ByVal info As DirectoryInfo)
+            MyBase.New(info)
+        End Sub
 
         ''' <summary>
         ''' Bytes of every file in the whole subtree. Throws where something can't be read; links to
@@ -126,33 +135,15 @@ Namespace IWshRuntimeLibrary
     End Class
 
     Public Class File
-        Private ReadOnly _info As FileInfo
+        Inherits Item(Of FileInfo)
 
         Friend Sub New(ByVal info As FileInfo)
-            _info = info
+            MyBase.New(info)
         End Sub
-
-        Public ReadOnly Property Path As String
-            Get
-                Return _info.FullName
-            End Get
-        End Property
-
-        Public ReadOnly Property Name As String
-            Get
-                Return _info.Name
-            End Get
-        End Property
 
         Public ReadOnly Property Size As Object
             Get
                 Return _info.Length
-            End Get
-        End Property
-
-        Public ReadOnly Property Drive As Drive
-            Get
-                Return Drive.Holding(_info.FullName)
             End Get
         End Property
     End Class
