@@ -16,7 +16,7 @@ Namespace My
         ''' <summary>
         ''' Verifies My.Settings.key and sets verifiedKey when the key is accepted.
         ''' </summary>
-        Friend Shared Sub VerifyStoredKey()
+        Private Shared Sub VerifyStoredKey()
             If VerifyLicense(My.Settings.key, "1TP", licCompany, licUser, licenseType, licensedPCs, licExpire).Length < 1 Then verifiedKey = True
         End Sub
 
