@@ -449,7 +449,7 @@ Upd:    UpdateCheckedSum()
         End If
         ' A folder directly under a drive already has "C:\" as its parent, so the separator is
         ' added only when missing.
-        If Strings.Right(szPath, 1) <> "\" Then szPath &= "\"
+        If Strings.Right(szPath, 1) <> IO.Path.DirectorySeparatorChar Then szPath &= IO.Path.DirectorySeparatorChar
 Input:
         szTo = InputBox(Localize("rename_res2"), , szCurrent).Trim
         ' The same name in any letter case, or an empty answer, cancels.

@@ -129,7 +129,7 @@ Public Class JobTests
     Public Sub Job08_RenameAsksAgainOnForbiddenCharactersAndFollowsTheNewName()
         Ui.Run(Sub()
                    Dim m As Main = Ui.Fresh
-                   Dim dir As String = Ui.Folder("rename", "a.txt", "a")
+                   Dim dir As String = Ui.Folder("rename", "a.txt", "a", "docs/c.txt", "cc")
                    Dim f As TreeNode = Ui.Node(dir & "/a.txt")
                    f.Checked = True
                    Ui.Type("b?.txt")
@@ -138,10 +138,19 @@ Public Class JobTests
                    Ui.Press(Keys.F2)
                    Assert.Equal({Localize("rename_res2"), Localize("invalid_char1"), Localize("rename_res2")}, Ui.Shown)
                    Assert.True(File.Exists(dir & "/b.txt"))
-                   ' The program joins the new name with a backslash, which MONO_IOMAP maps to /.
-                   Assert.Equal(dir & "\b.txt", f.Name)
+                   Assert.Equal(dir & Path.DirectorySeparatorChar & "b.txt", f.Name)
                    Assert.Equal("[Full version only] ~ b.txt", f.Text)
-                   Assert.Equal(dir & "\b.txt ~ file ~ 0 byte", m.lbCRS.Items(1))
+                   Assert.Equal(dir & Path.DirectorySeparatorChar & "b.txt ~ file ~ 0 byte", m.lbCRS.Items(1))
+                   ' A renamed folder is rescanned; once it is ticked, a file inside it is refused.
+                   Dim d As TreeNode = Ui.Node(dir & "/docs")
+                   Ui.Type("docs2")
+                   Ui.Press(Keys.F2)
+                   Assert.Equal(dir & Path.DirectorySeparatorChar & "docs2", d.Name)
+                   d.Checked = True
+                   Ui.Shown.Clear()
+                   d.Nodes.Find(dir & "/docs2/c.txt", False).Single.Checked = True
+                   Assert.Equal(Localize("check_again"), Ui.Shown.Single)
+                   Assert.Equal(3, m.lbCRS.Items.Count)
                    m.tv.SelectedNode = m.tv.Nodes(0)
                    Ui.Shown.Clear()
                    Ui.Click(m.tsmiRename)
