@@ -179,7 +179,9 @@ Public Class Main
                             tv_AfterSelect(Me, New TreeViewEventArgs(tv_ots(0)))
                         End If
                     Else
-                        tv_ots(0).Remove()
+                        If tv_ots.Length > 0 Then
+                            tv_ots(0).Remove()
+                        End If
                         lbCRS.Items.RemoveAt(j)
                     End If
                 End If
@@ -202,9 +204,9 @@ Public Class Main
                 If r_item.ToString() <> ML("fs_right_prompt") Then
                     sSP = GetResFullPath(r_item.ToString()).Trim()
                     ' This blocks copying a folder into its own subtree. For example, "c:\a\b"
-                    ' matches "c:\a\*". The comparison is lowercased to match paths regardless of
+                    ' starts with "c:\a\". The comparison is lowercased to match paths regardless of
                     ' case.
-                    If fd.SelectedPath.ToLower() Like sSP.ToLower() + "\*" Then
+                    If fd.SelectedPath.ToLower().StartsWith(sSP.ToLower() + "\") Then
                         MsgBox(ML("cannot_copy") + vbCrLf + sSP + " -> " + fd.SelectedPath, MsgBoxStyle.Exclamation + MsgBoxStyle.ApplicationModal)
                         Exit Sub
                     End If
@@ -273,7 +275,7 @@ Public Class Main
                 For Each r_item In lbCRS.Items
                     If r_item.ToString() <> ML("fs_right_prompt") Then
                         sSP = GetResFullPath(r_item.ToString()).Trim()
-                        If fd.SelectedPath.ToLower() Like sSP.ToLower() + "\*" Then
+                        If fd.SelectedPath.ToLower().StartsWith(sSP.ToLower() + "\") Then
                             MsgBox(ML("cannot_move") + vbCrLf + sSP + " -> " + fd.SelectedPath, MsgBoxStyle.Exclamation + MsgBoxStyle.ApplicationModal)
                             ' This exit bypasses the UpdateCheckedSum at the end, so it is called
                             ' here.
@@ -329,7 +331,9 @@ Public Class Main
                                 tv_AfterSelect(Me, New TreeViewEventArgs(tv_ots(0)))
                             End If
                         Else
-                            tv_ots(0).Remove()
+                            If tv_ots.Length > 0 Then
+                                tv_ots(0).Remove()
+                            End If
                             lbCRS.Items.RemoveAt(m)
                         End If
                     End If
@@ -457,8 +461,8 @@ Public Class Main
                             Exit For
                         End If
                     Next
-                    ' Every occurrence of the old name in the label is replaced.
-                    tv.SelectedNode.Text = tv.SelectedNode.Text.Replace(f_name, t_name)
+                    ' Only the old name at the end of the label is replaced; the size before it stays.
+                    tv.SelectedNode.Text = Microsoft.VisualBasic.Left(tv.SelectedNode.Text, tv.SelectedNode.Text.Length - f_name.Length) + t_name
                     ' The stored path must follow the rename, or later lookups by Name will miss
                     ' this node.
                     tv.SelectedNode.Name = f_path + t_name

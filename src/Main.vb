@@ -311,7 +311,7 @@ Upd:    UpdateCheckedSum()
             ' copy the folder into itself.
             If lbi.ToString = Localize("fs_right_prompt") Then Continue For
             szCRP = GetResFullPath(lbi.ToString).Trim
-            If fbd.SelectedPath.ToLower Like (szCRP.ToLower & IO.Path.DirectorySeparatorChar & "*") Then
+            If fbd.SelectedPath.ToLower.StartsWith(szCRP.ToLower & IO.Path.DirectorySeparatorChar) Then
                 MsgBox(Localize("cannot_copy") & vbCrLf & szCRP & " -> " & fbd.SelectedPath, MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -371,7 +371,7 @@ Upd:    UpdateCheckedSum()
         For Each lbi In lbCRS.Items
             If lbi.ToString = Localize("fs_right_prompt") Then Continue For
             szCRP = GetResFullPath(lbi.ToString).Trim
-            If fbd.SelectedPath.ToLower Like (szCRP.ToLower & IO.Path.DirectorySeparatorChar & "*") Then
+            If fbd.SelectedPath.ToLower.StartsWith(szCRP.ToLower & IO.Path.DirectorySeparatorChar) Then
                 MsgBox(Localize("cannot_move") & vbCrLf & szCRP & " -> " & fbd.SelectedPath, MsgBoxStyle.Exclamation) : GoTo Upd
             End If
         Next
@@ -471,7 +471,8 @@ Input:
                 ' Only the first list row with exactly this path is updated.
                 If szCRP = tv.SelectedNode.Name Then lbCRS.Items(i) = lbCRS.Items(i).ToString.Replace(tv.SelectedNode.Name, szPath & szTo) : Exit For
             Next
-            tv.SelectedNode.Text = tv.SelectedNode.Text.Replace(szCurrent, szTo)
+            ' Only the name at the end of the text is replaced, so the size before it stays.
+            tv.SelectedNode.Text = Strings.Left(tv.SelectedNode.Text, tv.SelectedNode.Text.Length - szCurrent.Length) & szTo
             tv.SelectedNode.Name = szPath & szTo
             GoTo Su
         Else
@@ -768,7 +769,7 @@ Inp:            Dim key As String = InputBox(Localize("input_key_prompt"), , , -
                 ' sizes, so nothing is counted twice.
                 For i As Integer = iC To 1 Step -1
                     szCRP = GetResFullPath(lbCRS.Items(i).ToString).Trim.ToLower
-                    If szCRP Like (e.Node.Name.ToLower & IO.Path.DirectorySeparatorChar & "*") Then
+                    If szCRP.StartsWith(e.Node.Name.ToLower & IO.Path.DirectorySeparatorChar) Then
                         If lbCRS.Items(i).ToString Like ("*0" & Localize("byte")) Then
                             iSize = 0
                         ElseIf FileIO.FileSystem.FileExists(szCRP) Then
@@ -794,7 +795,7 @@ Inp:            Dim key As String = InputBox(Localize("input_key_prompt"), , , -
                 ' If an ancestor is already checked, this item is covered by it and is unchecked
                 ' again.
                 For i As Integer = iC To 1 Step -1
-                    If e.Node.Name.ToLower Like (GetResFullPath(lbCRS.Items(i).ToString).Trim.ToLower & IO.Path.DirectorySeparatorChar & "*") Then
+                    If e.Node.Name.ToLower.StartsWith(GetResFullPath(lbCRS.Items(i).ToString).Trim.ToLower & IO.Path.DirectorySeparatorChar) Then
                         e.Node.Checked = False
                         MsgBox(Localize("check_again"), MsgBoxStyle.Information)
                         Exit Sub
@@ -805,7 +806,7 @@ Inp:            Dim key As String = InputBox(Localize("input_key_prompt"), , , -
             If FileIO.FileSystem.FileExists(e.Node.Name) Then
                 Dim iC As Integer = lbCRS.Items.Count - 1
                 For i As Integer = iC To 1 Step -1
-                    If (e.Node.Name.ToLower Like (GetResFullPath(lbCRS.Items(i).ToString).Trim.ToLower & IO.Path.DirectorySeparatorChar & "*")) Then
+                    If (e.Node.Name.ToLower.StartsWith(GetResFullPath(lbCRS.Items(i).ToString).Trim.ToLower & IO.Path.DirectorySeparatorChar)) Then
                         e.Node.Checked = False
                         MsgBox(Localize("check_again"), MsgBoxStyle.Information)
                         Exit Sub

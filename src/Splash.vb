@@ -57,22 +57,25 @@ Public Class Splash
         End If
         ' Stops once the form is hidden, up to 400 ms later.
         Do While Me.Visible
-            Select Case lProgress.Text
-                Case Localize("computing1")
-                    lProgress.Text = Localize("computing1") & " >"
-                Case Localize("computing1") & " >"
-                    lProgress.Text = Localize("computing1") & " > >"
-                Case Localize("computing1") & " > >"
-                    lProgress.Text = Localize("computing1") & " > > >"
-                Case Localize("computing1") & " > > >"
-                    lProgress.Text = Localize("computing1") & " > > > >"
-                Case Localize("computing1") & " > > > >"
-                    lProgress.Text = Localize("computing1") & " > > > > >"
-                Case Localize("computing1") & " > > > > >"
-                    lProgress.Text = Localize("computing1") & " > > > > > >"
-                Case Localize("computing1") & " > > > > > >"
-                    lProgress.Text = Localize("computing1") & " >"
-            End Select
+            ' The label belongs to the form's thread, so the text is changed there.
+            Me.BeginInvoke(New MethodInvoker(Sub()
+                Select Case lProgress.Text
+                    Case Localize("computing1")
+                        lProgress.Text = Localize("computing1") & " >"
+                    Case Localize("computing1") & " >"
+                        lProgress.Text = Localize("computing1") & " > >"
+                    Case Localize("computing1") & " > >"
+                        lProgress.Text = Localize("computing1") & " > > >"
+                    Case Localize("computing1") & " > > >"
+                        lProgress.Text = Localize("computing1") & " > > > >"
+                    Case Localize("computing1") & " > > > >"
+                        lProgress.Text = Localize("computing1") & " > > > > >"
+                    Case Localize("computing1") & " > > > > >"
+                        lProgress.Text = Localize("computing1") & " > > > > > >"
+                    Case Localize("computing1") & " > > > > > >"
+                        lProgress.Text = Localize("computing1") & " >"
+                End Select
+            End Sub))
             Thread.Sleep(400)
         Loop
     End Sub

@@ -12,6 +12,15 @@ Public Class JobTests
                    Dim tmp As TreeNode = drive.Nodes.Find("/tmp", False)(0)
                    Assert.Matches("^[\d,.]+ (bytes?|KB|MB|GB) ~ tmp$", tmp.Text)
                    Assert.True(m.tsslLicense.IsLink)
+                   ' The splash's label moves, and only on the form's own thread.
+                   Using s As New Splash
+                       Dim offThread As Boolean
+                       AddHandler s.lProgress.TextChanged, Sub() offThread = offThread OrElse s.InvokeRequired
+                       s.Show()
+                       Ui.Settle()
+                       Assert.StartsWith(Localize("computing1") & " >", s.lProgress.Text)
+                       Assert.False(offThread)
+                   End Using
                End Sub)
     End Sub
 
@@ -129,8 +138,8 @@ Public Class JobTests
     Public Sub Job08_RenameAsksAgainOnForbiddenCharactersAndFollowsTheNewName()
         Ui.Run(Sub()
                    Dim m As Main = Ui.Fresh
-                   Dim dir As String = Ui.Folder("rename", "a.txt", "a", "docs/c.txt", "cc")
-                   Dim f As TreeNode = Ui.Node(dir & "/a.txt")
+                   Dim dir As String = Ui.Folder("rename", "version", "a", "docs/c.txt", "cc")
+                   Dim f As TreeNode = Ui.Node(dir & "/version")
                    f.Checked = True
                    Ui.Type("b?.txt")
                    Ui.Answer(DialogResult.OK)

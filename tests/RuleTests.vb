@@ -44,7 +44,7 @@ Public Class RuleTests
         Ui.Run(Sub()
                    Dim m As Main = Ui.Fresh
                    File.WriteAllText("/tmp/1tp-test-tally.txt", "abc")
-                   Dim dir As String = Ui.Folder("tally", "a.txt", "a", "b.txt", "bbbbb")
+                   Dim dir As String = Ui.Folder("tally [1]", "a.txt", "a", "b.txt", "bbbbb")
                    Try
                        Ui.Node("/tmp/1tp-test-tally.txt").Checked = True
                        Assert.Equal("Checked: 0 folder / 0 byte, 1 file / 3 bytes", m.tsslSum.Text)
@@ -70,7 +70,7 @@ Public Class RuleTests
     Public Sub CopyAndMoveRefuseAFolderIntoItselfAndCopiesBesideItselfAreNumbered()
         Ui.Run(Sub()
                    Dim m As Main = Ui.Fresh
-                   Dim dir As String = Ui.Folder("into", "a.txt", "a", "sub/b.txt", "b")
+                   Dim dir As String = Ui.Folder("into [1]", "a.txt", "a", "sub/b.txt", "b")
                    Ui.Node(dir).Checked = True
                    Ui.Pick(dir & "/sub")
                    Ui.Click(m.tsbCopy)
