@@ -1,5 +1,8 @@
 Imports System.Drawing.Text
 
+''' <summary>
+''' Code half of the Preferences dialog whose controls the designer file builds.
+''' </summary>
 Public Class Options
     Private _inLoad As Boolean
 
