@@ -61,9 +61,9 @@ Public Class About
 #End Region
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Me.Text = Localize("about") & "1Tree Pro"
+        Me.Text = Localize("about") & EFN
         lMember.Text = Localize("twes")
-        lVer.Text = Localize("version") & "7.1 (" & Localize("build") & "050)"
+        lVer.Text = Localize("version") & MAIN_VER & " (" & Localize("build") & BUILD_VER & ")"
         lCopyright.Text = Localize("copyright") & copyright & " ZaldaNor Software Limited. " & Localize("rights")
         tt.SetToolTip(pbCompLogo, Localize("comp_home"))
         tt.SetToolTip(pbProdLogo, Localize("prod_home"))

@@ -914,7 +914,7 @@ R:          MsgBox(Localize("rom") & vbCrLf & szCRP, MsgBoxStyle.Exclamation) : 
     Public Sub LoadLangText()
         If startPath Like "*Debug" = False Then : On Error Resume Next : End If
         ' tsmiAbout has no AccessibleDescription, so the loops below leave it alone.
-        tsmiAbout.Text = Localize("about") & "1Tree Pro"    'should be load first
+        tsmiAbout.Text = Localize("about") & EFN    'should be load first
         Dim tsddb As ToolStripDropDownButton, bIC As Boolean
         ' On toolbar items AccessibleName holds the tooltip key, and on menu items
         ' AccessibleDescription holds the text key. Items without one keep their designer text.
@@ -952,34 +952,34 @@ R:          MsgBox(Localize("rom") & vbCrLf & szCRP, MsgBoxStyle.Exclamation) : 
         ' Cleared first so repeated calls don't add the languages twice. "-" is added as a
         ' separator, which the TypeOf test below skips.
         With tsddbLang : .DropDownItems.Clear()
-            .DropDownItems.Add("Čeština") : .DropDownItems.Add("Dansk") : .DropDownItems.Add("Deutsch") : .DropDownItems.Add("English")
-            .DropDownItems.Add("Español") : .DropDownItems.Add("Français") : .DropDownItems.Add("Italiano") : .DropDownItems.Add("Magyar")
-            .DropDownItems.Add("Norsk") : .DropDownItems.Add("Polski") : .DropDownItems.Add("Slovenščina") : .DropDownItems.Add("Svenska")
-            .DropDownItems.Add("Türkçe") : .DropDownItems.Add("Русский") : .DropDownItems.Add("Українська") : .DropDownItems.Add("العربية")
-            .DropDownItems.Add("简体中文") : .DropDownItems.Add("繁體中文") : .DropDownItems.Add("-") : .DropDownItems.Add(Localize("free_key"))
+            .DropDownItems.Add(CS_L) : .DropDownItems.Add(DA_L) : .DropDownItems.Add(DE_L) : .DropDownItems.Add(EN_L)
+            .DropDownItems.Add(ES_L) : .DropDownItems.Add(FR_L) : .DropDownItems.Add(IT_L) : .DropDownItems.Add(HU_L)
+            .DropDownItems.Add(NO_L) : .DropDownItems.Add(PL_L) : .DropDownItems.Add(SL_L) : .DropDownItems.Add(SV_L)
+            .DropDownItems.Add(TR_L) : .DropDownItems.Add(RU_L) : .DropDownItems.Add(UK_L) : .DropDownItems.Add(AR_L)
+            .DropDownItems.Add(SC_L) : .DropDownItems.Add(TC_L) : .DropDownItems.Add("-") : .DropDownItems.Add(Localize("free_key"))
         End With
         For Each tsi As Object In tsddbLang.DropDownItems
             If TypeOf tsi Is ToolStripMenuItem Then
                 With DirectCast(tsi, ToolStripMenuItem)
                     ' These names must match the Select Case in tsddbLang_DropDownItemClicked.
-                    If (My.Settings.lang = "en" AndAlso .Text = "English") OrElse
-                   (My.Settings.lang = "sc" AndAlso .Text = "简体中文") OrElse
-                   (My.Settings.lang = "cs" AndAlso .Text = "Čeština") OrElse
-                   (My.Settings.lang = "da" AndAlso .Text = "Dansk") OrElse
-                   (My.Settings.lang = "de" AndAlso .Text = "Deutsch") OrElse
-                   (My.Settings.lang = "ar" AndAlso .Text = "العربية") OrElse
-                   (My.Settings.lang = "pl" AndAlso .Text = "Polski") OrElse
-                   (My.Settings.lang = "es" AndAlso .Text = "Español") OrElse
-                   (My.Settings.lang = "uk" AndAlso .Text = "Українська") OrElse
-                   (My.Settings.lang = "no" AndAlso .Text = "Norsk") OrElse
-                   (My.Settings.lang = "ru" AndAlso .Text = "Русский") OrElse
-                   (My.Settings.lang = "tr" AndAlso .Text = "Türkçe") OrElse
-                   (My.Settings.lang = "sv" AndAlso .Text = "Svenska") OrElse
-                   (My.Settings.lang = "sl" AndAlso .Text = "Slovenščina") OrElse
-                   (My.Settings.lang = "hu" AndAlso .Text = "Magyar") OrElse
-                   (My.Settings.lang = "it" AndAlso .Text = "Italiano") OrElse
-                   (My.Settings.lang = "fr" AndAlso .Text = "Français") OrElse
-                   (My.Settings.lang = "tc" AndAlso .Text = "繁體中文") Then
+                    If (My.Settings.lang = "en" AndAlso .Text = EN_L) OrElse
+                   (My.Settings.lang = "sc" AndAlso .Text = SC_L) OrElse
+                   (My.Settings.lang = "cs" AndAlso .Text = CS_L) OrElse
+                   (My.Settings.lang = "da" AndAlso .Text = DA_L) OrElse
+                   (My.Settings.lang = "de" AndAlso .Text = DE_L) OrElse
+                   (My.Settings.lang = "ar" AndAlso .Text = AR_L) OrElse
+                   (My.Settings.lang = "pl" AndAlso .Text = PL_L) OrElse
+                   (My.Settings.lang = "es" AndAlso .Text = ES_L) OrElse
+                   (My.Settings.lang = "uk" AndAlso .Text = UK_L) OrElse
+                   (My.Settings.lang = "no" AndAlso .Text = NO_L) OrElse
+                   (My.Settings.lang = "ru" AndAlso .Text = RU_L) OrElse
+                   (My.Settings.lang = "tr" AndAlso .Text = TR_L) OrElse
+                   (My.Settings.lang = "sv" AndAlso .Text = SV_L) OrElse
+                   (My.Settings.lang = "sl" AndAlso .Text = SL_L) OrElse
+                   (My.Settings.lang = "hu" AndAlso .Text = HU_L) OrElse
+                   (My.Settings.lang = "it" AndAlso .Text = IT_L) OrElse
+                   (My.Settings.lang = "fr" AndAlso .Text = FR_L) OrElse
+                   (My.Settings.lang = "tc" AndAlso .Text = TC_L) Then
                         .Checked = True : bIC = True : Exit For
                     End If
                 End With
@@ -990,7 +990,7 @@ R:          MsgBox(Localize("rom") & vbCrLf & szCRP, MsgBoxStyle.Exclamation) : 
             For Each tsi As Object In tsddbLang.DropDownItems
                 If TypeOf tsi Is ToolStripMenuItem Then
                     With DirectCast(tsi, ToolStripMenuItem)
-                        If .Text = "English" Then .Checked = True : Exit For
+                        If .Text = EN_L Then .Checked = True : Exit For
                     End With
                 End If
             Next
@@ -1002,24 +1002,24 @@ R:          MsgBox(Localize("rom") & vbCrLf & szCRP, MsgBoxStyle.Exclamation) : 
         tsddbLang.HideDropDown()
         Dim o As String = My.Settings.lang
         Select Case e.ClickedItem.Text
-            Case "English" : My.Settings.lang = "en"
-            Case "Svenska" : My.Settings.lang = "sv"
-            Case "Deutsch" : My.Settings.lang = "de"
-            Case "Dansk" : My.Settings.lang = "da"
-            Case "Español" : My.Settings.lang = "es"
-            Case "简体中文" : My.Settings.lang = "sc"
-            Case "Čeština" : My.Settings.lang = "cs"
-            Case "Türkçe" : My.Settings.lang = "tr"
-            Case "العربية" : My.Settings.lang = "ar"
-            Case "Norsk" : My.Settings.lang = "no"
-            Case "Русский" : My.Settings.lang = "ru"
-            Case "Slovenščina" : My.Settings.lang = "sl"
-            Case "Українська" : My.Settings.lang = "uk"
-            Case "Magyar" : My.Settings.lang = "hu"
-            Case "Français" : My.Settings.lang = "fr"
-            Case "Polski" : My.Settings.lang = "pl"
-            Case "Italiano" : My.Settings.lang = "it"
-            Case "繁體中文" : My.Settings.lang = "tc"
+            Case EN_L : My.Settings.lang = "en"
+            Case SV_L : My.Settings.lang = "sv"
+            Case DE_L : My.Settings.lang = "de"
+            Case DA_L : My.Settings.lang = "da"
+            Case ES_L : My.Settings.lang = "es"
+            Case SC_L : My.Settings.lang = "sc"
+            Case CS_L : My.Settings.lang = "cs"
+            Case TR_L : My.Settings.lang = "tr"
+            Case AR_L : My.Settings.lang = "ar"
+            Case NO_L : My.Settings.lang = "no"
+            Case RU_L : My.Settings.lang = "ru"
+            Case SL_L : My.Settings.lang = "sl"
+            Case UK_L : My.Settings.lang = "uk"
+            Case HU_L : My.Settings.lang = "hu"
+            Case FR_L : My.Settings.lang = "fr"
+            Case PL_L : My.Settings.lang = "pl"
+            Case IT_L : My.Settings.lang = "it"
+            Case TC_L : My.Settings.lang = "tc"
             ' This item opens the translation page and leaves lang unchanged, so nothing is
             ' reloaded.
             Case Localize("free_key") : OpenRes(My.Settings.u_translate)

@@ -151,7 +151,7 @@ Public Class Options
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
         ' Only the controls change here, which previews the defaults. Nothing is saved until Save.
         cbFontName.Text = "Segoe UI"
-        cbSize.Text = "9"
+        cbSize.Text = DefaultFontSize.ToString
         cbLocation.Text = SelfService.Localize("top")
         cbSeparator.Text = "~"
         cbCD.Checked = False
