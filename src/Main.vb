@@ -24,7 +24,6 @@ Public Class Main
 
     Public Sub Me_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         If startPath Like "*Debug" = False Then : On Error Resume Next : End If
-        Dim drives As DriveInfo()
         Dim infoText As String
         Dim usb As TreeNode
         Dim t1, t2, t3 As Timer
@@ -50,11 +49,10 @@ Public Class Main
         AdjustToolbar(My.Settings.toolbarLocation)
 
         WaitPrompt(Localize("computing"), Me, lProgress)
-        drives = DriveInfo.GetDrives
         ' Set before the drive nodes are added so they go in already sorted by used space.
         tv.TreeViewNodeSorter = New SizeSorter()
 
-        For Each di As DriveInfo In drives
+        For Each di As DriveInfo In DriveInfo.GetDrives
             If di.IsReady Then
                 If di.DriveType = DriveType.CDRom Then
                     If My.Settings.cd = False Then
@@ -67,12 +65,12 @@ Public Class Main
                     End If
                 End If
 
-                infoText = di.VolumeLabel & " " & "(" & di.Name.Replace(":\", ":") & ")" & " " & My.Settings.separator & " " & Localize("total_size") & IntelligentSize(di.TotalSize) & Localize("free_space") & IntelligentSize(di.TotalFreeSpace)
+                infoText = di.VolumeLabel & " (" & di.Name.Replace(":\", ":") & ") " & My.Settings.separator & " " & Localize("total_size") & IntelligentSize(di.TotalSize) & Localize("free_space") & IntelligentSize(di.TotalFreeSpace)
 
                 If di.DriveType = DriveType.CDRom Then
                     usb = New TreeNode(infoText, 3, 3)
                 ElseIf di.DriveType = DriveType.Network Then
-                    infoText = New IWshRuntimeLibrary.FileSystemObject().GetDrive(di.Name).ShareName & " " & "(" & di.Name.Replace(":\", ":") & ")" & My.Settings.separator & " " & Localize("total_size") & IntelligentSize(di.TotalSize) & Localize("free_space") & IntelligentSize(di.TotalFreeSpace)
+                    infoText = New IWshRuntimeLibrary.FileSystemObject().GetDrive(di.Name).ShareName & " (" & di.Name.Replace(":\", ":") & ")" & My.Settings.separator & " " & Localize("total_size") & IntelligentSize(di.TotalSize) & Localize("free_space") & IntelligentSize(di.TotalFreeSpace)
                     usb = New TreeNode(infoText, 4, 4)
                 ElseIf di.Name.ToLower.Contains(Environment.GetEnvironmentVariable("SystemDrive").ToLower) Then
                     usb = New TreeNode(infoText, 5, 5)
@@ -89,7 +87,7 @@ Public Class Main
             End If
         Next
         ' Selects the last drive node. With no ready drive the index is -1 and the call fails.
-        tv.SelectedNode = DirectCast(tv.Nodes(tv.Nodes.Count - 1), Windows.Forms.TreeNode)
+        tv.SelectedNode = tv.Nodes(tv.Nodes.Count - 1)
         UpdateCheckedSum()
         AfterPrompt(Me, lProgress)
 
@@ -326,8 +324,8 @@ Upd:    UpdateCheckedSum()
                         ' - name", with N from 0 to 1000. When all 1001 names are taken, nothing
                         ' is copied.
                         For j As Integer = 0 To 1000
-                            If FileIO.FileSystem.FileExists(fbd.SelectedPath & "\" & "1TP Copy" & " " & j.ToString & " - " & fi.Name) = False Then
-                                FileIO.FileSystem.CopyFile(szCRP, fbd.SelectedPath & "\" & "1TP Copy" & " " & j.ToString & " - " & fi.Name, FileIO.UIOption.AllDialogs)
+                            If FileIO.FileSystem.FileExists(fbd.SelectedPath & "\" & "1TP Copy " & j.ToString & " - " & fi.Name) = False Then
+                                FileIO.FileSystem.CopyFile(szCRP, fbd.SelectedPath & "\" & "1TP Copy " & j.ToString & " - " & fi.Name, FileIO.UIOption.AllDialogs)
                                 Exit For
                             End If
                         Next
@@ -338,8 +336,8 @@ Upd:    UpdateCheckedSum()
                     Dim di As New IO.DirectoryInfo(szCRP)
                     If fbd.SelectedPath.ToLower = di.Parent.FullName.ToLower Then
                         For j As Integer = 0 To 1000
-                            If FileIO.FileSystem.DirectoryExists(fbd.SelectedPath & "\" & "1TP Copy" & " " & j.ToString & " - " & di.Name) = False Then
-                                FileIO.FileSystem.CopyDirectory(szCRP, fbd.SelectedPath & "\" & "1TP Copy" & " " & j.ToString & " - " & di.Name, FileIO.UIOption.AllDialogs)
+                            If FileIO.FileSystem.DirectoryExists(fbd.SelectedPath & "\" & "1TP Copy " & j.ToString & " - " & di.Name) = False Then
+                                FileIO.FileSystem.CopyDirectory(szCRP, fbd.SelectedPath & "\" & "1TP Copy " & j.ToString & " - " & di.Name, FileIO.UIOption.AllDialogs)
                                 Exit For
                             End If
                         Next
@@ -583,9 +581,9 @@ Su:     If FileIO.FileSystem.DirectoryExists(szPath & szTo) Then
                         Dim infoText As String
                         If di.IsReady Then
                             If di.DriveType = DriveType.Network Then
-                                infoText = New IWshRuntimeLibrary.FileSystemObject().GetDrive(di.Name).ShareName & " " & "(" & di.Name.Replace(":\", ":").ToUpper & ")" & My.Settings.separator & " " & Localize("total_size") & IntelligentSize(di.TotalSize) & Localize("free_space") & IntelligentSize(di.TotalFreeSpace)
+                                infoText = New IWshRuntimeLibrary.FileSystemObject().GetDrive(di.Name).ShareName & " (" & di.Name.Replace(":\", ":").ToUpper & ")" & My.Settings.separator & " " & Localize("total_size") & IntelligentSize(di.TotalSize) & Localize("free_space") & IntelligentSize(di.TotalFreeSpace)
                             Else
-                                infoText = di.VolumeLabel & " " & "(" & di.Name.Replace(":\", ":").ToUpper & ")" & " " & My.Settings.separator & " " & Localize("total_size") & IntelligentSize(di.TotalSize) & Localize("free_space") & IntelligentSize(di.TotalFreeSpace)
+                                infoText = di.VolumeLabel & " (" & di.Name.Replace(":\", ":").ToUpper & ") " & My.Settings.separator & " " & Localize("total_size") & IntelligentSize(di.TotalSize) & Localize("free_space") & IntelligentSize(di.TotalFreeSpace)
                             End If
                             tv.SelectedNode.Text = infoText
                             tv.SelectedNode.Tag = di.TotalSize - di.TotalFreeSpace
@@ -835,10 +833,10 @@ Inp:            Dim key As String = InputBox(Localize("input_key_prompt"), , , -
                 Else
                     lbCRS.Items.Add(e.Node.Name & " " & My.Settings.separator & " " & Localize("folder1") & " " & My.Settings.separator & " " & IntelligentSize(CLng(e.Node.Tag)))
                     If lbCRS.Tag Is Nothing Then
-                        lbCRS.Tag = "0" & "|" & "0" & "|1|" & e.Node.Tag.ToString
+                        lbCRS.Tag = "0|0|1|" & e.Node.Tag.ToString
                     Else
                         If lbCRS.Tag.ToString.Trim.Length < 1 Then
-                            lbCRS.Tag = "0" & "|" & "0" & "|1|" & e.Node.Tag.ToString
+                            lbCRS.Tag = "0|0|1|" & e.Node.Tag.ToString
                         Else
                             aTag = lbCRS.Tag.ToString.Split("|")
                             lbCRS.Tag = aTag(0) & "|" & aTag(1) & "|" & (CInt(aTag(2)) + 1).ToString & "|" & (CLng(aTag(3)) + CLng(e.Node.Tag)).ToString

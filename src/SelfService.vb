@@ -19,8 +19,7 @@ Module SelfService
             lV = wc.DownloadString(My.Settings.u_ver)
             If lV.Length > 2 AndAlso lV.Length < 10 Then
                 If lV <> MAIN_VER Then
-                    Dim mr As MsgBoxResult = MsgBox(Localize("new_ver_found"), MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.MsgBoxSetForeground)
-                    If mr = MsgBoxResult.Ok Then
+                    If MsgBox(Localize("new_ver_found"), MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.MsgBoxSetForeground) = MsgBoxResult.Ok Then
                         Select Case My.Settings.lang
                             Case "sc"
                                 OpenRes(My.Settings.u_updates_sc)
