@@ -25,7 +25,7 @@ Public Class Main
     Public Sub Me_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         If startPath Like "*Debug" = False Then : On Error Resume Next : End If
         Dim infoText As String
-        Dim usb As TreeNode
+        Dim driveNode As TreeNode
         Dim t1, t2, t3 As Timer
 
         ' Places the form at 0.382 of the free space rather than the centre. For example, a
@@ -68,22 +68,22 @@ Public Class Main
                 infoText = di.VolumeLabel & " (" & di.Name.Replace(":\", ":") & ") " & My.Settings.separator & " " & Localize("total_size") & IntelligentSize(di.TotalSize) & Localize("free_space") & IntelligentSize(di.TotalFreeSpace)
 
                 If di.DriveType = DriveType.CDRom Then
-                    usb = New TreeNode(infoText, 3, 3)
+                    driveNode = New TreeNode(infoText, 3, 3)
                 ElseIf di.DriveType = DriveType.Network Then
                     infoText = New IWshRuntimeLibrary.FileSystemObject().GetDrive(di.Name).ShareName & " (" & di.Name.Replace(":\", ":") & ")" & My.Settings.separator & " " & Localize("total_size") & IntelligentSize(di.TotalSize) & Localize("free_space") & IntelligentSize(di.TotalFreeSpace)
-                    usb = New TreeNode(infoText, 4, 4)
+                    driveNode = New TreeNode(infoText, 4, 4)
                 ElseIf di.Name.ToLower.Contains(Environment.GetEnvironmentVariable("SystemDrive").ToLower) Then
-                    usb = New TreeNode(infoText, 5, 5)
+                    driveNode = New TreeNode(infoText, 5, 5)
                 Else
-                    usb = New TreeNode(infoText, 0, 0)
+                    driveNode = New TreeNode(infoText, 0, 0)
                 End If
                 ' Name is the lower-cased root such as "c:\". Nodes.Find and the file system calls
                 ' key on Name, while Text is only for display.
-                usb.Name = di.Name.ToLower
+                driveNode.Name = di.Name.ToLower
                 ' Used bytes: 500 GB total with 200 GB free gives 300 GB, which is what the sorter
                 ' compares.
-                usb.Tag = di.TotalSize - di.TotalFreeSpace
-                tv.Nodes.Add(usb)
+                driveNode.Tag = di.TotalSize - di.TotalFreeSpace
+                tv.Nodes.Add(driveNode)
             End If
         Next
         ' Selects the last drive node. With no ready drive the index is -1 and the call fails.

@@ -172,12 +172,12 @@ Module SelfService
             Dim objFso As New IWshRuntimeLibrary.FileSystemObject
             Dim objFol As IWshRuntimeLibrary.Folder = objFso.GetFolder(dirPath)
             Try
-                Dim number1 As Integer = objFol.SubFolders.Count
+                Dim subFolderCount As Integer = objFol.SubFolders.Count
             Catch ex As Exception
                 Return 0
             End Try
             Try
-                Dim number2 As Integer = objFol.Files.Count
+                Dim fileCount As Integer = objFol.Files.Count
             Catch ex As Exception
                 Return 0
             End Try
@@ -208,24 +208,24 @@ Module SelfService
         If Not startPath Like "*Debug" Then
             On Error Resume Next
         End If
-        ' Items read "category ~ description ~ name", with the separator padded by spaces. "A ~ B
-        ' ~ C ~ D" returns "A ~ B".
-        Dim treV As String = item.Substring(0, item.LastIndexOf(" " & My.Settings.separator & " "))
-        treV = treV.Substring(0, treV.LastIndexOf(" " & My.Settings.separator & " "))
-        Return treV
+        ' Items read "path ~ kind ~ size", with the separator padded by spaces. "A ~ B ~ C ~ D"
+        ' returns "A ~ B".
+        Dim resPath As String = item.Substring(0, item.LastIndexOf(" " & My.Settings.separator & " "))
+        resPath = resPath.Substring(0, resPath.LastIndexOf(" " & My.Settings.separator & " "))
+        Return resPath
     End Function
-    'Replace delimiters for both normal resources and Desktop resources
+    'Replace the delimiters of a checked resource's row
     Public Function GetItemWithNewSeparator(ByVal item As String, ByVal oldSeparator As String) As String
         If Not startPath Like "*Debug" Then
             On Error Resume Next
         End If
         ' The +3 skips space, separator and space, assuming a one-character separator. Only the
-        ' last two separators are rewritten; any inside the category part keep the old one.
-        Dim dispName As String = item.Substring(item.LastIndexOf(" " & oldSeparator & " ") + 3)
-        Dim treV As String = item.Substring(0, item.LastIndexOf(" " & oldSeparator & " "))
-        Dim descri As String = treV.Substring(treV.LastIndexOf(" " & oldSeparator & " ") + 3)
-        Dim category As String = treV.Substring(0, treV.LastIndexOf(" " & oldSeparator & " "))
-        Return category & " " & My.Settings.separator & " " & descri & " " & My.Settings.separator & " " & dispName
+        ' last two separators are rewritten; any inside the path keep the old one.
+        Dim size As String = item.Substring(item.LastIndexOf(" " & oldSeparator & " ") + 3)
+        Dim pathAndKind As String = item.Substring(0, item.LastIndexOf(" " & oldSeparator & " "))
+        Dim kind As String = pathAndKind.Substring(pathAndKind.LastIndexOf(" " & oldSeparator & " ") + 3)
+        Dim resPath As String = pathAndKind.Substring(0, pathAndKind.LastIndexOf(" " & oldSeparator & " "))
+        Return resPath & " " & My.Settings.separator & " " & kind & " " & My.Settings.separator & " " & size
     End Function
     'Return translated text by LangElement("?") e.g. Localize("single_user")
     Public Function Localize(ByVal entry As String) As String
