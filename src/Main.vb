@@ -242,12 +242,10 @@ Public Class Main
         ' named it.
         If CheckROMResources() Then GoTo Upd
         If permanently Then
-            ' AbortRetryIgnore (2) Or OkCancel (1) gives 3, which is YesNoCancel, so the box has a
-            ' Yes button and only Yes goes on. The same sum is used in the other confirmation
-            ' prompts.
-            If MsgBox(Localize("del_right"), (MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.OkCancel Or MsgBoxStyle.Question)) <> MsgBoxResult.Yes Then GoTo Upd
+            ' Only Yes goes on.
+            If MsgBox(Localize("del_right"), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then GoTo Upd
         Else
-            If MsgBox(Localize("rb_right"), (MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.OkCancel Or MsgBoxStyle.Question)) <> MsgBoxResult.Yes Then GoTo Upd
+            If MsgBox(Localize("rb_right"), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then GoTo Upd
         End If
         Dim bFile As Boolean, tnColl As TreeNode()
         Dim szCRP As String = String.Empty
@@ -519,7 +517,7 @@ Su:     If FileIO.FileSystem.DirectoryExists(szPath & szTo) Then
             ' Row 0 is the prompt and must not count as a selection.
             lbCRS.SetSelected(0, False)
             If lbCRS.SelectedItems.Count > 0 Then
-                If MsgBox(Localize("remove_right"), (MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.OkCancel Or MsgBoxStyle.Question)) <> MsgBoxResult.Yes Then
+                If MsgBox(Localize("remove_right"), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then
                     Exit Sub
                 End If
             End If
