@@ -5,65 +5,65 @@ Imports System.Xml
 ''' </summary>
 Public Module Declarer
     '-----PUBLIC CONSTS-----
-    '1. major version
+    'Major version
     Public Const MAIN_VER As String = "7.1"
-    '2.0 - build stamp
+    'Build stamp
     Public Const BUILD_VER As String = "050"
-    '3.1 - effective file name
+    'Effective file name
     Public Const EFN As String = "1Tree Pro"
-    '4.4 - basic size
+    'Basic font size
     Public Const DefaultFontSize As Integer = 9
-    '5.1 - czech language
+    'Czech language
     Public Const CS_L As String = "Čeština"
-    '5.2 - danish language
+    'Danish language
     Public Const DA_L As String = "Dansk"
-    '5.3 - german languge
+    'German language
     Public Const DE_L As String = "Deutsch"
-    '5.4 - english language
+    'English language
     Public Const EN_L As String = "English"
-    '5.5 - spanish language
+    'Spanish language
     Public Const ES_L As String = "Español"
-    '5.6 - french language
+    'French language
     Public Const FR_L As String = "Français"
-    '5.7 - italian language
+    'Italian language
     Public Const IT_L As String = "Italiano"
-    '5.8 - magyar language
+    'Hungarian language
     Public Const HU_L As String = "Magyar"
-    '5.9 - norwegian language
+    'Norwegian language
     Public Const NO_L As String = "Norsk"
-    '5.10 - polish language
+    'Polish language
     Public Const PL_L As String = "Polski"
-    '5.11 - slovene language
+    'Slovene language
     Public Const SL_L As String = "Slovenščina"
-    '5.12 - swedish language
+    'Swedish language
     Public Const SV_L As String = "Svenska"
-    '5.13 - turkish language
+    'Turkish language
     Public Const TR_L As String = "Türkçe"
-    '5.14 -'5.17 - more languages
+    'More languages
     Public Const RU_L As String = "Русский"
     Public Const UK_L As String = "Українська"
     Public Const SC_L As String = "简体中文"
     Public Const TC_L As String = "繁體中文"
     Public Const AR_L As String = "العربية"
     '-----PUBLIC VARIABLES-----
-    '1. application start path
+    'Application start path
     Public startPath As String = String.Empty
-    '2.1 Verified key
+    'Verified key
     Public verifiedKey As Boolean = False
-    '2.2 License type
+    'License type
     Public licenseType As String = String.Empty
-    '2.3 Licensed PCs
+    'Licensed PCs
     Public licensedPCs As String = String.Empty
-    '3.Xmldocument
+    'Language XmlDocument
     Public LangDocument As New XmlDocument()
     ''' <summary>
     ''' Set by the Splash constructor; Localize reads translations from it.
     ''' </summary>
     Public LangElement As XmlElement
-    '3.X lic includes
+    'License details
     Public licUser As String = String.Empty
     Public licCompany As String = String.Empty
     Public licExpire As String = String.Empty
-    '4 copyright
+    'Copyright
     Public copyright As String = "2009-" & Now.Year.ToString
 End Module
